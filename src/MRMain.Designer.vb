@@ -237,8 +237,8 @@ Partial Class MRMain
         'L_Score
         '
         Me.L_Score.Columns.Add(Me.c1)
-        Me.L_Score.Columns.Add(Me.c2)
         Me.L_Score.Columns.Add(Me.c3)
+        Me.L_Score.Columns.Add(Me.c2)
         Me.L_Score.Dock = System.Windows.Forms.DockStyle.Fill
         Me.L_Score.Location = New System.Drawing.Point(0, 0)
         Me.L_Score.Name = "L_Score"

@@ -489,8 +489,10 @@ Public Class MRMain
     Private Sub M_Game_Load_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M_Game_Load.Click
         MROpen1.Filter = "*.MRSQ|*.MRSQ"
         If MROpen1.ShowDialog = DialogResult.OK Then
-            ' Load_Game does not redraw, so the board is repainted here.
+            ' Load_Game does not redraw, so the board is repainted here, from a numbered picture
+            ' drawn again for the loaded size.
             Load_Game(MROpen1.FileName)
+            If Me.M_Game_SetBackground.Checked Then Draw_Number_Cells()
             Draw_all_Cell()
         End If
     End Sub
@@ -596,7 +598,7 @@ Public Class MRMain
         Dim basedir As String
         basedir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
 
-        basedir &= "\images\"
+        basedir &= "/images/"
         List_Files.Items.Clear()
         Dim y As String
         Dim x() As String = System.IO.Directory.GetFiles(basedir)
@@ -615,7 +617,7 @@ Public Class MRMain
     Private Sub b_background_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b_background.Click
         If List_Files.SelectedIndices.Count > 0 Then
             Dim file As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
-            file &= "\images\" & List_Files.Items(List_Files.SelectedIndices(0)).Text
+            file &= "/images/" & List_Files.Items(List_Files.SelectedIndices(0)).Text
             Pic_buf.Image = New Bitmap(file)
             Me.M_Game_SetBackground.Checked = False
             Reset_Game_image()
@@ -628,7 +630,7 @@ Public Class MRMain
     Private Sub List_Files_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles List_Files.SelectedIndexChanged
         If List_Files.SelectedIndices.Count > 0 Then
             Dim file As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
-            file &= "\images\" & List_Files.Items(List_Files.SelectedIndices(0)).Text
+            file &= "/images/" & List_Files.Items(List_Files.SelectedIndices(0)).Text
             Pic_Sample.Image = New Bitmap(file)
         End If
     End Sub
