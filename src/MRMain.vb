@@ -29,7 +29,8 @@ Public Class MRMain
             Dim MRlic_Frm As New MRLicense_Frm
             MRlic_Frm.ShowDialog()
             If MRLicense.Check_shareware <> -1 Then
-                Application.Exit()
+                ' Posted, so that the exit comes once the form has finished loading.
+                Me.BeginInvoke(New MethodInvoker(AddressOf Application.Exit))
             End If
         Else
             If MRLicense.Check_shareware <> -1 Then

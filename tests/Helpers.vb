@@ -6,17 +6,26 @@
 Public Class Dialogs
     Implements IDisposable
     Public ReadOnly Seen As New List(Of String)
-    Public Answer As Action(Of Form) = Sub(f)
-                                           If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close()
-                                       End Sub
+    Public Answer As Action(Of Form) = AddressOf Accept
     Private WithEvents Clock As New Timer With {.Interval = 50, .Enabled = True}
 
     Private Sub Clock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Clock.Tick
         Dim count As Integer = Application.OpenForms.Count
         If count > 0 AndAlso Application.OpenForms(count - 1).Modal Then
-            Seen.Add(Application.OpenForms(count - 1).Text)
-            Answer(Application.OpenForms(count - 1))
+            Dim dialog As Form = Application.OpenForms(count - 1)
+            Seen.Add(dialog.Text)
+            ' Answered outside the tick, with the clock going again, so that a dialog that the
+            ' answer opens is answered too.
+            Clock.Stop()
+            dialog.BeginInvoke(Sub()
+                                   Clock.Start()
+                                   Answer(dialog)
+                               End Sub)
         End If
+    End Sub
+
+    Public Shared Sub Accept(ByVal f As Form)
+        If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -1,6 +1,4 @@
 Public Class MRMainTests
-    Shared ReadOnly Dir As String = IO.Path.GetDirectoryName(GetType(MRMain).Assembly.Location)
-
     <Fact>
     Public Sub Start_shows_scrambled_5x5_board_images_scores_and_trial_message()
         Using d As New Dialogs
@@ -83,13 +81,24 @@ Public Class MRMainTests
             Dim today As String = Date.Today.ToShortDateString()
             Assert.Equal(-1, CInt(Field(f, "MovesX")))
             Assert.Contains("5x5|7|" & today, IO.File.ReadAllLines(MRScore.Score_File))
-            Dim list As New ListView
-            MRScore.Get_Score(list)
-            Assert.Equal({"5x5", "7", today}, list.Items(2).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
             Assert.Equal(Enumerable.Range(1, 25), Cells(f).OrderBy(Function(v) v))
             Click_Cell(f, 0, 0)
             Assert.Equal(0, CInt(Field(f, "MovesX")))
             Assert.False(f.Check_win())
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Scores_are_listed_under_Square_Moves_Date_and_kept_after_a_restart()
+        IO.File.Delete(MRScore.Score_File)
+        Using d As New Dialogs
+            Dim f As MRMain = Start()
+            Assert.Equal({"Square", "Moves", "Date"}, f.L_Score.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Text))
+            Win_In(f, 7)
+            f.Close()
+            f = Start()
+            Assert.Equal({"5x5", "7", Date.Today.ToShortDateString()}, f.L_Score.Items(2).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
             f.Close()
         End Using
     End Sub
@@ -230,6 +239,33 @@ Public Class MRMainFileTests
             Assert.Equal(2, d.Seen.Count)
             Assert.True(f.M_Game_SetBackground.Checked)
             f.Close()
+        End Using
+    End Sub
+End Class
+
+Public Class MRMainMenuTests
+    <Fact>
+    Public Sub Help_Manual_shows_how_to_play_and_closes()
+        Dim text As String = ""
+        Using d As New Dialogs
+            Dim f As MRMain = Start()
+            d.Answer = Sub(dialog)
+                           text = CType(dialog, Frm_Help).t_manual.Text
+                           Dialogs.Accept(dialog)
+                       End Sub
+            f.M_Help_Manual.PerformClick()
+            Assert.Contains("Click a tile beside the empty cell", text)
+            Assert.DoesNotContain(Application.OpenForms.Cast(Of Form), Function(o) TypeOf o Is Frm_Help)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Exit_closes_the_program()
+        Using d As New Dialogs
+            Dim f As MRMain = Start()
+            f.M_Game_Exit.PerformClick()
+            Assert.False(f.Visible)
         End Using
     End Sub
 End Class
