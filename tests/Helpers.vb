@@ -1,35 +1,45 @@
 ''' <summary>
 ''' Answers the modal dialogs that a test's calls open, so that no test waits on a click: every
-''' 50 ms the newest modal form goes to Answer, which by default presses its accept button (OK,
-''' Yes, Open) or else closes it. Seen keeps the title of each dialog answered.
+''' 50 ms the newest modal form goes to Answer, which by default hands the licence dialog to
+''' License and presses the accept button (OK, Yes, Open) of any other, or else closes it. Seen
+''' keeps the title of each dialog answered.
 ''' </summary>
 Public Class Dialogs
     Implements IDisposable
     Public ReadOnly Seen As New List(Of String)
     Public Answer As Action(Of Form) = AddressOf Accept
+    Public License As Action(Of MRLicense_Frm) = Sub(lic) lic.Close()
+    Private ReadOnly Answered As New HashSet(Of Form)
     Private WithEvents Clock As New Timer With {.Interval = 50, .Enabled = True}
 
     Private Sub Clock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Clock.Tick
         Dim count As Integer = Application.OpenForms.Count
-        If count > 0 AndAlso Application.OpenForms(count - 1).Modal Then
+        If count > 0 AndAlso Application.OpenForms(count - 1).Modal AndAlso Not Answered.Contains(Application.OpenForms(count - 1)) Then
             Dim dialog As Form = Application.OpenForms(count - 1)
+            Answered.Add(dialog)
             Seen.Add(dialog.Text)
-            ' Answered outside the tick, with the clock going again, so that a dialog that the
-            ' answer opens is answered too.
-            Clock.Stop()
-            dialog.BeginInvoke(Sub()
-                                   Clock.Start()
-                                   Answer(dialog)
-                               End Sub)
+            ' Answered outside the tick, so that a dialog that the answer opens is answered too.
+            dialog.BeginInvoke(Answer, dialog)
         End If
     End Sub
 
-    Public Shared Sub Accept(ByVal f As Form)
-        If f.AcceptButton IsNot Nothing Then f.AcceptButton.PerformClick() Else f.Close()
+    Public Sub Accept(ByVal f As Form)
+        If TypeOf f Is MRLicense_Frm Then
+            License(f)
+        ElseIf f.AcceptButton IsNot Nothing Then
+            f.AcceptButton.PerformClick()
+        Else
+            f.Close()
+        End If
     End Sub
 
+    ''' <summary>
+    ''' Also takes what a test's Application.Exit leaves for the next message loop, which would
+    ''' otherwise end the next test's first dialog unseen.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Clock.Dispose()
+        Application.DoEvents()
     End Sub
 End Class
 

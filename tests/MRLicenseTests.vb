@@ -44,19 +44,14 @@ Public Class MRLicenseTests
         Dim still_open As Boolean
         Using d As New Dialogs
             Dim f As MRMain = Start()
-            d.Answer = Sub(dialog)
-                           Dim lic As MRLicense_Frm = TryCast(dialog, MRLicense_Frm)
-                           If lic Is Nothing Then
-                               Dialogs.Accept(dialog)
-                           Else
-                               state = lic.l_state.Text
-                               lic.b_register.PerformClick()
-                               lic.t_code.Text = "ABCD-1234"
-                               lic.b_register.PerformClick()
-                               still_open = lic.Visible
-                               lic.Close()
-                           End If
-                       End Sub
+            d.License = Sub(lic)
+                            state = lic.l_state.Text
+                            lic.b_register.PerformClick()
+                            lic.t_code.Text = "ABCD-1234"
+                            lic.b_register.PerformClick()
+                            still_open = lic.Visible
+                            lic.Close()
+                        End Sub
             d.Seen.Clear()
             f.M_Help_License.PerformClick()
             Assert.Contains("27 days", state)
@@ -72,15 +67,10 @@ Public Class MRLicenseTests
         First_Run(31)
         Dim state As String = ""
         Using d As New Dialogs
-            d.Answer = Sub(dialog)
-                           Dim lic As MRLicense_Frm = TryCast(dialog, MRLicense_Frm)
-                           If lic Is Nothing Then
-                               Dialogs.Accept(dialog)
-                           Else
-                               state = lic.l_state.Text
-                               lic.Close()
-                           End If
-                       End Sub
+            d.License = Sub(lic)
+                            state = lic.l_state.Text
+                            lic.Close()
+                        End Sub
             Dim f As MRMain = Start()
             Application.DoEvents()
             Assert.Contains("expired", state)

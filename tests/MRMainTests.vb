@@ -119,17 +119,20 @@ Public Class MRMainTests
         End Using
     End Sub
 End Class
+
 Public Class MRMainFileTests
     Shared ReadOnly Saved As String = IO.Path.Combine(IO.Path.GetTempPath(), "MRSquare.Tests.MRSQ")
     Shared ReadOnly Image_File As String = IO.Path.GetDirectoryName(GetType(MRMain).Assembly.Location) & "/images/blank.jpg"
 
     <Fact>
-    Public Sub Save_game_writes_header_size_moves_and_one_row_a_line()
+    Public Sub Save_game_menu_writes_header_size_moves_and_one_row_a_line()
         Using d As New Dialogs
             Dim f As MRMain = Start()
             f.M_Games_3x3.PerformClick()
             Click_Cell(f, 1, 2)
-            f.Save_Game(Saved)
+            IO.File.Delete(Saved)
+            f.MRSave1.FileName = Saved
+            f.M_Game_Save.PerformClick()
             Dim lines As String() = IO.File.ReadAllLines(Saved)
             Dim sq As Integer(,) = Board(f)
             Assert.Equal(6, lines.Length)
@@ -251,7 +254,7 @@ Public Class MRMainMenuTests
             Dim f As MRMain = Start()
             d.Answer = Sub(dialog)
                            text = CType(dialog, Frm_Help).t_manual.Text
-                           Dialogs.Accept(dialog)
+                           d.Accept(dialog)
                        End Sub
             f.M_Help_Manual.PerformClick()
             Assert.Contains("Click a tile beside the empty cell", text)
