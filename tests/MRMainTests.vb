@@ -268,7 +268,7 @@ Public Class MRMainMenuTests
         Using d As New Dialogs
             Dim f As MRMain = Start()
             f.M_Game_Exit.PerformClick()
-            Assert.False(f.Visible)
+            Assert.True(f.IsDisposed)
         End Using
     End Sub
 End Class
