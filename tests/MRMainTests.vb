@@ -61,11 +61,7 @@ Public Class MRMainTests
     Sub Win_In(ByVal f As MRMain, ByVal moves As Integer)
         Dim size As Integer = Field(f, "SQ_Size")
         Dim sq As Integer(,) = Field(f, "SQ")
-        For y As Integer = 0 To size
-            For x As Integer = 0 To size
-                sq(x, y) = y * (size + 1) + x + 1
-            Next
-        Next
+        f.Reset_Square()
         sq(size - 1, size) = sq(size, size)
         sq(size, size) -= 1
         Set_Field(f, "MovesX", moves - 1)
