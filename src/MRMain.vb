@@ -8,6 +8,8 @@ Public Class MRMain
     Public Sub Reset_Game_image()
         ' Requires Pic_buf.Image to be set. The clone lets drawing on Game_BMP leave Pic_buf
         ' intact as the source picture.
+        If Game_OBJ IsNot Nothing Then Game_OBJ.Dispose()
+        If Game_BMP IsNot Nothing Then Game_BMP.Dispose()
         Game_BMP = Pic_buf.Image.Clone
         Game_OBJ = Graphics.FromImage(Game_BMP)
         Pic_Game.Image = Game_BMP
@@ -144,6 +146,7 @@ Public Class MRMain
                 End If
             Next
         Next
+        g.Dispose()
         Pic_buf.Invalidate()
     End Sub
     Sub Draw_all_Cell()
@@ -160,7 +163,9 @@ Public Class MRMain
             For X As Integer = 0 To SQ_Size
                 valor = SQ(X, Y)
                 col += 1
-                If Value_Max = valor Then
+                ' Once the game is won (MovesX = -1) the empty cell shows its piece, so the whole
+                ' picture stands.
+                If Value_Max = valor And MovesX <> -1 Then
                     Game_OBJ.FillRectangle(New SolidBrush(Color.Black), CInt((X) * sizex), _
                      CInt(Y * sizey), CInt(sizex + 1), CInt(sizey + 1))
                 Else
@@ -197,7 +202,7 @@ Public Class MRMain
                 If xo = x And yo = y Then
                     col += 1
                     valor = SQ(x, y)
-                    If Value_Max = valor Then
+                    If Value_Max = valor And MovesX <> -1 Then
                         Game_OBJ.FillRectangle(New SolidBrush(Color.Black), CInt((x) * sizex), _
                          CInt(y * sizey), CInt(sizex + 1), CInt(sizey + 1))
                     Else
@@ -216,13 +221,12 @@ Public Class MRMain
             l_moves.Text = "Moves: " & MovesX
         End If
         ' A win counts only once a move has been made, so a solved board that was never moved does
-        ' not score. MovesX = -1 then marks the game as finished, which makes the next click offer
-        ' a new game instead of moving.
+        ' not score. MovesX = -1 then marks the game as finished, which shows the whole picture and
+        ' makes the next click offer a new game instead of moving.
         If Check_win() And MovesX > 0 Then
             Dim save As Integer = MovesX
             MovesX = -1
-            Pic_Game.Image = Pic_buf.Image.Clone
-            Pic_Game.Invalidate()
+            Draw_all_Cell()
             MRSave_Score(save)
         End If
     End Sub
@@ -329,7 +333,9 @@ Public Class MRMain
     ''' Clears every cell to 0 and fixes the empty cell at the bottom-right. It then places values
     ''' Value_Max - 1 down to 1 on random cells that are still 0. The search starts on the occupied
     ''' corner, which forces at least one random draw. CInt(Rnd() * SQ_Size) rounds, so indexes 0
-    ''' and SQ_Size are drawn about half as often as the others.
+    ''' and SQ_Size are drawn about half as often as the others. With the empty cell in its corner,
+    ''' only an even count of pairs out of order can be slid back into order, so an odd deal swaps
+    ''' its first two tiles.
     ''' </summary>
     Sub Scamble()
         Dim A As Integer = 0
@@ -353,6 +359,16 @@ Public Class MRMain
             SQ(Scamx, Scamy) = A
             A -= 1
         Loop
+        For i As Integer = 0 To Value_Max - 2
+            For j As Integer = i + 1 To Value_Max - 2
+                If SQ(i Mod (SQ_Size + 1), i \ (SQ_Size + 1)) > SQ(j Mod (SQ_Size + 1), j \ (SQ_Size + 1)) Then A += 1
+            Next
+        Next
+        If A Mod 2 = 1 Then
+            Scamx = SQ(0, 0)
+            SQ(0, 0) = SQ(1, 0)
+            SQ(1, 0) = Scamx
+        End If
         Draw_all_Cell()
     End Sub
 
@@ -456,8 +472,8 @@ Public Class MRMain
     End Sub
     ''' <summary>
     ''' File layout: the header line, then "Size: n", then "Moves: m", then n lines of
-    ''' pipe-separated values, one per row. Any error is swallowed. A game saved after a win stores
-    ''' Moves: -1 and loads as finished.
+    ''' pipe-separated values, one per row. An error is told in a message. A game saved after a win
+    ''' stores Moves: -1 and loads as finished.
     ''' </summary>
     Public Sub Save_Game(ByVal filename1 As String)
         Try
@@ -483,7 +499,7 @@ Public Class MRMain
             Next
             sw.Close()
         Catch ex As Exception
-
+            MsgBox("Error saving file " & filename1)
         End Try
     End Sub
 
@@ -498,13 +514,17 @@ Public Class MRMain
         End If
     End Sub
     Public Sub Load_Game(ByVal filename1 As String)
+        ' A file that breaks off or doesn't fit leaves the game as it was.
+        Dim Old_SQ As Integer(,) = SQ.Clone
+        Dim Old_Size As Integer = SQ_Size, Old_Max As Integer = Value_Max, Old_Moves As Integer = MovesX
+        Dim sr As IO.StreamReader = Nothing
         Try
 
             If Not IO.File.Exists(filename1) Then
                 MsgBox("Error loading file" & filename1)
                 Exit Sub
             End If
-            Dim sr As New IO.StreamReader(filename1)
+            sr = New IO.StreamReader(filename1)
             Dim text As String
             Dim x As Integer
             Dim y As Integer
@@ -537,7 +557,13 @@ Public Class MRMain
             Next
             sr.Close()
         Catch ex As Exception
-
+            SQ = Old_SQ
+            SQ_Size = Old_Size
+            Value_Max = Old_Max
+            MovesX = Old_Moves
+            MsgBox("Error loading file" & filename1)
+        Finally
+            If sr IsNot Nothing Then sr.Close()
         End Try
 
     End Sub

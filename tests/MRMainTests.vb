@@ -23,6 +23,13 @@ Public Class MRMainTests
             Assert.Equal(2, CInt(Field(f, "SQ_Size")))
             Assert.Equal(Enumerable.Range(1, 9), Cells(f).OrderBy(Function(v) v))
             Assert.Equal("Moves: 0", f.l_moves.Text)
+            ' With the empty cell in its corner, only an even count of pairs out of order can be
+            ' slid back into order.
+            For deal As Integer = 1 To 20
+                f.M_Games_3x3.PerformClick()
+                Dim tiles As List(Of Integer) = Cells(f).Take(8).ToList()
+                Assert.Equal(0, tiles.Select(Function(v, i) tiles.Skip(i + 1).Count(Function(w) w < v)).Sum() Mod 2)
+            Next
             f.Close()
         End Using
     End Sub
@@ -136,6 +143,9 @@ Public Class MRMainFileTests
             For y As Integer = 0 To 2
                 Assert.Equal(sq(0, y) & "|" & sq(1, y) & "|" & sq(2, y), lines(3 + y))
             Next
+            Dim seen As Integer = d.Seen.Count
+            f.Save_Game(IO.Path.Combine(Saved, "not_a_folder.MRSQ"))
+            Assert.Equal(seen + 1, d.Seen.Count)
             f.Close()
         End Using
     End Sub
