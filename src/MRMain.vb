@@ -47,7 +47,7 @@ Public Class MRMain
     ''' Value_Max = tiles * tiles marks the empty cell.
     ''' </summary>
     Dim SQ(9, 9) As Integer
-    Dim XQ, YQ As Integer
+    Dim Empty_X, Empty_Y As Integer
     ''' <summary>
     ''' Numbers cells row-major: SQ(x, y) = y * (SQ_Size + 1) + x + 1. On 4x4, SQ(2, 1) = 7, and the
     ''' bottom-right cell holds Value_Max.
@@ -60,11 +60,11 @@ Public Class MRMain
                 SQ(x, y) = A
             Next
         Next
-        XQ = SQ_Size
-        YQ = SQ_Size
+        Empty_X = SQ_Size
+        Empty_Y = SQ_Size
     End Sub
     Sub Draw_Number_Cells()
-        Dim H As Integer = 0
+        Dim number As Integer = 0
         Dim col1 As Integer = 0
         Dim valor1 As Integer = 0
         Dim center As StringFormat
@@ -80,9 +80,9 @@ Public Class MRMain
         sizex = CDbl(Pic_buf.Image.Width) / CDbl((SQ_Size + 1))
         sizey = CDbl(Pic_buf.Image.Height) / CDbl((SQ_Size + 1))
 
-        Dim aa As Integer
+        Dim font_size As Integer
         Dim g As Graphics = Graphics.FromImage(Pic_buf.Image)
-        H = 0
+        number = 0
         For y As Integer = 0 To SQ_Size
             For x As Integer = 0 To SQ_Size
                 valor1 = (y * (SQ_Size + 1) + (x + 1))
@@ -96,10 +96,10 @@ Public Class MRMain
 
                 Dim PX1 As Integer = CInt(x * sizex)
                 Dim PY1 As Integer = CInt(y * sizey)
-                H += 1
+                number += 1
                 ' The cell at the last position is the empty slot and is drawn grey with no
                 ' number.
-                If H <> Value_Max Then
+                If number <> Value_Max Then
                     If valor1 = SQ(x, y) Then
                         g.FillRectangle(New SolidBrush(Color.FromArgb(col1, 0, 0)), PX1, PY1 _
                                , CInt(sizex), CInt(sizey))
@@ -113,29 +113,29 @@ Public Class MRMain
                                             CInt(sizey - (i * 2)))
 
                     Next
-                    Dim s As String = H
+                    Dim s As String = number
 
                     ' Font size shrinks as the grid grows so numbers fit the 400 px picture.
                     Select Case SQ_Size
                         Case 2
-                            aa = 40
+                            font_size = 40
                         Case 3
-                            aa = 26
+                            font_size = 26
                         Case 4
-                            aa = 20
+                            font_size = 20
                         Case 5
-                            aa = 16
+                            font_size = 16
                         Case 6
-                            aa = 12
+                            font_size = 12
                         Case 7
-                            aa = 10
+                            font_size = 10
                         Case 8
-                            aa = 9
+                            font_size = 9
                         Case 9
-                            aa = 7
+                            font_size = 7
                     End Select
 
-                    g.DrawString(s, New Font("Arial", aa, FontStyle.Bold), New SolidBrush(Color.Yellow),
+                    g.DrawString(s, New Font("Arial", font_size, FontStyle.Bold), New SolidBrush(Color.Yellow),
                     New RectangleF(PX1, PY1, CSng(sizex), CSng(sizey)), center)
                 Else
                     g.FillRectangle(New SolidBrush(Color.Gray), PX1 + 2, PY1 + 2 _
@@ -243,14 +243,13 @@ Public Class MRMain
             Dim sizex As Double = CDbl(Pic_Game.Width) / CDbl((SQ_Size + 1))
             Dim sizey As Double = CDbl(Pic_Game.Height) / CDbl((SQ_Size + 1))
             Dim px, py As Integer
-            ' Here y walks columns and x walks rows, so Change_Cell(y, x) receives (column, row).
             ' The strict < and > tests mean a click exactly on a cell border hits no cell.
-            For y As Integer = 0 To SQ_Size
-                For x As Integer = 0 To SQ_Size
-                    px = CInt(y * sizex)
-                    py = CInt(x * sizey)
+            For x As Integer = 0 To SQ_Size
+                For y As Integer = 0 To SQ_Size
+                    px = CInt(x * sizex)
+                    py = CInt(y * sizey)
                     If e.X > px And e.X < px + sizex And e.Y > py And e.Y < py + sizey Then
-                        Change_Cell(y, x)
+                        Change_Cell(x, y)
                     End If
                 Next
             Next
@@ -273,8 +272,8 @@ Public Class MRMain
                 If SQ(x1 - 1, y1) = Value_Max Then
                     SQ(x1 - 1, y1) = SQ(x1, y1)
                     SQ(x1, y1) = Value_Max
-                    XQ = x1
-                    YQ = y1
+                    Empty_X = x1
+                    Empty_Y = y1
                     MovesX += 1
                     Draw_Single_Cell(x1, y1)
                     Draw_Single_Cell(x1 - 1, y1)
@@ -284,8 +283,8 @@ Public Class MRMain
                 If SQ(x1 + 1, y1) = Value_Max Then
                     SQ(x1 + 1, y1) = SQ(x1, y1)
                     SQ(x1, y1) = Value_Max
-                    XQ = x1
-                    YQ = y1
+                    Empty_X = x1
+                    Empty_Y = y1
                     MovesX += 1
                     Draw_Single_Cell(x1, y1)
                     Draw_Single_Cell(x1 + 1, y1)
@@ -295,8 +294,8 @@ Public Class MRMain
                 If SQ(x1, y1 - 1) = Value_Max Then
                     SQ(x1, y1 - 1) = SQ(x1, y1)
                     SQ(x1, y1) = Value_Max
-                    XQ = x1
-                    YQ = y1
+                    Empty_X = x1
+                    Empty_Y = y1
                     MovesX += 1
                     Draw_Single_Cell(x1, y1)
                     Draw_Single_Cell(x1, y1 - 1)
@@ -306,8 +305,8 @@ Public Class MRMain
                 If SQ(x1, y1 + 1) = Value_Max Then
                     SQ(x1, y1 + 1) = SQ(x1, y1)
                     SQ(x1, y1) = Value_Max
-                    XQ = x1
-                    YQ = y1
+                    Empty_X = x1
+                    Empty_Y = y1
                     MovesX += 1
                     Draw_Single_Cell(x1, y1)
                     Draw_Single_Cell(x1, y1 + 1)
@@ -337,7 +336,7 @@ Public Class MRMain
     ''' only an even count of pairs out of order can be slid back into order, so an odd deal swaps
     ''' its first two tiles.
     ''' </summary>
-    Sub Scamble()
+    Sub Scramble()
         Dim A As Integer = 0
         For x As Integer = 0 To SQ_Size
             For y As Integer = 0 To SQ_Size
@@ -345,18 +344,18 @@ Public Class MRMain
             Next
         Next
         SQ(SQ_Size, SQ_Size) = Value_Max
-        XQ = SQ_Size
-        YQ = SQ_Size
+        Empty_X = SQ_Size
+        Empty_Y = SQ_Size
         A = Value_Max - 1
-        Dim Scamx, Scamy As Integer
+        Dim Cell_X, Cell_Y As Integer
         Do While A >= 1
-            Scamx = SQ_Size
-            Scamy = SQ_Size
-            Do While SQ(Scamx, Scamy) <> 0
-                Scamx = CInt(Rnd() * SQ_Size)
-                Scamy = CInt(Rnd() * SQ_Size)
+            Cell_X = SQ_Size
+            Cell_Y = SQ_Size
+            Do While SQ(Cell_X, Cell_Y) <> 0
+                Cell_X = CInt(Rnd() * SQ_Size)
+                Cell_Y = CInt(Rnd() * SQ_Size)
             Loop
-            SQ(Scamx, Scamy) = A
+            SQ(Cell_X, Cell_Y) = A
             A -= 1
         Loop
         For i As Integer = 0 To Value_Max - 2
@@ -365,9 +364,9 @@ Public Class MRMain
             Next
         Next
         If A Mod 2 = 1 Then
-            Scamx = SQ(0, 0)
+            A = SQ(0, 0)
             SQ(0, 0) = SQ(1, 0)
-            SQ(1, 0) = Scamx
+            SQ(1, 0) = A
         End If
         Draw_all_Cell()
     End Sub
@@ -397,9 +396,9 @@ Public Class MRMain
 
 
         Draw_all_Cell()
-        ' Moves are zeroed before scrambling so the label drawn by Scamble shows 0.
+        ' Moves are zeroed before scrambling so the label drawn by Scramble shows 0.
         MovesX = 0
-        Scamble()
+        Scramble()
         Draw_all_Cell()
     End Sub
     Private Sub M_Games_3x3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M_Games_3x3.Click
@@ -439,26 +438,26 @@ Public Class MRMain
     ''' was set.
     ''' </summary>
     Sub MRSave_Score(ByVal moves As Integer)
-        Dim a As Integer = 0
-        Dim Square, Score As String
+        Dim best As Integer = 0
+        Dim Square, Size_Text As String
         Dim Size As Integer = SQ_Size + 1
-        Dim S As Boolean = False
+        Dim New_Record As Boolean = False
         For i As Integer = 0 To L_Score.Items.Count - 1
             Square = L_Score.Items(i).Text
-            Score = Size & "x" & Size
-            If Square = Score Then
-                a = CInt(Int(L_Score.Items(i).SubItems(1).Text))
-                If a > moves Then
+            Size_Text = Size & "x" & Size
+            If Square = Size_Text Then
+                best = CInt(Int(L_Score.Items(i).SubItems(1).Text))
+                If best > moves Then
                     L_Score.Items(i).SubItems(1).Text = moves
                     L_Score.Items(i).SubItems(2).Text = Date.Today().ToShortDateString()
                     MsgBox("NEW RECORD!!!!! Contratulations!!! You finished in " & moves & " moves ")
-                    S = True
+                    New_Record = True
                 Else
                     MsgBox("Contratulations!!! You finished in " & moves & " moves ")
                 End If
             End If
         Next
-        If S Then
+        If New_Record Then
             MRScore.Save_Score(L_Score)
         End If
 
@@ -528,7 +527,7 @@ Public Class MRMain
             Dim text As String
             Dim x As Integer
             Dim y As Integer
-            Dim valx() As String
+            Dim values() As String
             text = sr.ReadLine
             ' The header must match exactly, or nothing is loaded.
             If text <> "CALVINEX Square 1.0" Then
@@ -550,9 +549,9 @@ Public Class MRMain
             MovesX = CInt(text)
             For y = 0 To SQ_Size
                 text = sr.ReadLine
-                valx = text.Split(CChar("|"))
+                values = text.Split(CChar("|"))
                 For x = 0 To SQ_Size
-                    SQ(x, y) = CInt(valx(x))
+                    SQ(x, y) = CInt(values(x))
                 Next
             Next
             sr.Close()
@@ -627,12 +626,12 @@ Public Class MRMain
 
         basedir &= "/images/"
         List_Files.Items.Clear()
-        Dim y As String
-        Dim x() As String = System.IO.Directory.GetFiles(basedir)
-        Dim z As String
-        For Each y In x
-            z = y.Remove(0, basedir.Length)
-            List_Files.Items.Add(New ListViewItem(z))
+        Dim file As String
+        Dim files() As String = System.IO.Directory.GetFiles(basedir)
+        Dim file_name As String
+        For Each file In files
+            file_name = file.Remove(0, basedir.Length)
+            List_Files.Items.Add(New ListViewItem(file_name))
         Next
     End Sub
 
