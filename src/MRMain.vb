@@ -66,7 +66,6 @@ Public Class MRMain
     Sub Draw_Number_Cells()
         Dim number As Integer = 0
         Dim col1 As Integer = 0
-        Dim valor1 As Integer = 0
         Dim center As StringFormat
         center = New StringFormat()
         center.Alignment = StringAlignment.Center
@@ -77,15 +76,14 @@ Public Class MRMain
         Dim sizex As Double
         Dim sizey As Double
 
-        sizex = CDbl(Pic_buf.Image.Width) / CDbl((SQ_Size + 1))
-        sizey = CDbl(Pic_buf.Image.Height) / CDbl((SQ_Size + 1))
+        sizex = Pic_buf.Image.Width / (SQ_Size + 1)
+        sizey = Pic_buf.Image.Height / (SQ_Size + 1)
 
         Dim font_size As Integer
         Dim g As Graphics = Graphics.FromImage(Pic_buf.Image)
         number = 0
         For y As Integer = 0 To SQ_Size
             For x As Integer = 0 To SQ_Size
-                valor1 = (y * (SQ_Size + 1) + (x + 1))
                 ' With 4x4, y = 1 and x = 2, this gives 50 + 200 / 16 * 4 + 3 = 103. Values are
                 ' clamped to 255 for a valid colour channel.
                 col1 = CInt(50 + (200 / Value_Max * (y * (SQ_Size + 1)) + (x + 1)))
@@ -100,7 +98,7 @@ Public Class MRMain
                 ' The cell at the last position is the empty slot and is drawn grey with no
                 ' number.
                 If number <> Value_Max Then
-                    If valor1 = SQ(x, y) Then
+                    If number = SQ(x, y) Then
                         g.FillRectangle(New SolidBrush(Color.FromArgb(col1, 0, 0)), PX1, PY1 _
                                , CInt(sizex), CInt(sizey))
                     Else
@@ -108,7 +106,7 @@ Public Class MRMain
                                , CInt(sizex), CInt(sizey))
                     End If
                     For i As Integer = 0 To 9 Step 3
-                        g.DrawRectangle(New Pen(Color.Black), CInt(PX1 + i), CInt(PY1 + i),
+                        g.DrawRectangle(New Pen(Color.Black), PX1 + i, PY1 + i,
                                             CInt(sizex - (i * 2)),
                                             CInt(sizey - (i * 2)))
 
@@ -140,7 +138,7 @@ Public Class MRMain
                 Else
                     g.FillRectangle(New SolidBrush(Color.Gray), PX1 + 2, PY1 + 2 _
                        , CInt(sizex - 4), CInt(sizey - 4))
-                    g.DrawRectangle(New Pen(Color.Black), CInt(PX1 + 2), CInt(PY1 + 2),
+                    g.DrawRectangle(New Pen(Color.Black), PX1 + 2, PY1 + 2,
                                         CInt(sizex - 4),
                                         CInt(sizey - 4))
                 End If
@@ -150,10 +148,9 @@ Public Class MRMain
         Pic_buf.Invalidate()
     End Sub
     Sub Draw_all_Cell()
-        Dim valor, col As Integer
-        col = 0
-        Dim sizex As Double = CDbl(Pic_buf.Image.Width) / CDbl((SQ_Size + 1))
-        Dim sizey As Double = CDbl(Pic_buf.Image.Height) / CDbl((SQ_Size + 1))
+        Dim valor As Integer
+        Dim sizex As Double = Pic_buf.Image.Width / (SQ_Size + 1)
+        Dim sizey As Double = Pic_buf.Image.Height / (SQ_Size + 1)
 
         Game_OBJ.Clear(Color.Black)
 
@@ -162,7 +159,6 @@ Public Class MRMain
         For Y As Integer = 0 To SQ_Size
             For X As Integer = 0 To SQ_Size
                 valor = SQ(X, Y)
-                col += 1
                 ' Once the game is won (MovesX = -1) the empty cell shows its piece, so the whole
                 ' picture stands.
                 If Value_Max = valor And MovesX <> -1 Then
@@ -191,16 +187,14 @@ Public Class MRMain
 
     End Sub
     Sub Draw_Single_Cell(ByVal xo As Integer, ByVal yo As Integer)
-        Dim valor, col As Integer
-        col = 0
-        Dim sizex As Double = CDbl(Pic_buf.Image.Width) / CDbl((SQ_Size + 1))
-        Dim sizey As Double = CDbl(Pic_buf.Image.Height) / CDbl((SQ_Size + 1))
+        Dim valor As Integer
+        Dim sizex As Double = Pic_buf.Image.Width / (SQ_Size + 1)
+        Dim sizey As Double = Pic_buf.Image.Height / (SQ_Size + 1)
 
         Dim y1, x1 As Integer
         For y As Integer = 0 To SQ_Size
             For x As Integer = 0 To SQ_Size
                 If xo = x And yo = y Then
-                    col += 1
                     valor = SQ(x, y)
                     If Value_Max = valor And MovesX <> -1 Then
                         Game_OBJ.FillRectangle(New SolidBrush(Color.Black), CInt((x) * sizex), _
@@ -240,8 +234,8 @@ Public Class MRMain
         Else
             ' Hit-testing uses the control size, not the image size, because Pic_Game stretches
             ' the image to fill the control.
-            Dim sizex As Double = CDbl(Pic_Game.Width) / CDbl((SQ_Size + 1))
-            Dim sizey As Double = CDbl(Pic_Game.Height) / CDbl((SQ_Size + 1))
+            Dim sizex As Double = Pic_Game.Width / (SQ_Size + 1)
+            Dim sizey As Double = Pic_Game.Height / (SQ_Size + 1)
             Dim px, py As Integer
             ' The strict < and > tests mean a click exactly on a cell border hits no cell.
             For x As Integer = 0 To SQ_Size
@@ -446,7 +440,7 @@ Public Class MRMain
             Square = L_Score.Items(i).Text
             Size_Text = Size & "x" & Size
             If Square = Size_Text Then
-                best = CInt(Int(L_Score.Items(i).SubItems(1).Text))
+                best = CInt(L_Score.Items(i).SubItems(1).Text)
                 If best > moves Then
                     L_Score.Items(i).SubItems(1).Text = moves
                     L_Score.Items(i).SubItems(2).Text = Date.Today().ToShortDateString()
@@ -549,7 +543,7 @@ Public Class MRMain
             MovesX = CInt(text)
             For y = 0 To SQ_Size
                 text = sr.ReadLine
-                values = text.Split(CChar("|"))
+                values = text.Split("|"c)
                 For x = 0 To SQ_Size
                     SQ(x, y) = CInt(values(x))
                 Next

@@ -22,7 +22,7 @@ Module MRScore
     Public Sub Get_Score(ByVal list As ListView)
         list.Items.Clear()
         For Each text As String In IO.File.ReadAllLines(Score_File)
-            list.Items.Add(New ListViewItem(text.Split(CChar("|"))))
+            list.Items.Add(New ListViewItem(text.Split("|"c)))
         Next
     End Sub
     Public Sub Save_Score(ByVal list As ListView)
